@@ -55,8 +55,8 @@ Module MRLicense
         Dim license_file As StreamReader
         Dim line As String
 
-        app_path = Path.GetDirectoryName(Assembly.GetExecutingAssembly.GetName.CodeBase)
-        registration_file = app_path & "\" & "License"
+        app_path = Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location)
+        registration_file = Path.Combine(app_path, "License")
 
         If System.IO.File.Exists(registration_file) = False Then Return False
 
@@ -95,8 +95,8 @@ Module MRLicense
         Try
 
 
-            app_path = Path.GetDirectoryName(Assembly.GetExecutingAssembly.GetName.CodeBase)
-            registration_file = app_path & "\" & "License"
+            app_path = Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location)
+            registration_file = Path.Combine(app_path, "License")
             ' The old file is deleted first so the new code fully replaces it; any error is
             ' swallowed.
             If System.IO.File.Exists(registration_file) = True Then System.IO.File.Delete(registration_file)

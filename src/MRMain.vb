@@ -308,7 +308,7 @@ Public Class MRMain
         If nodx IsNot Nothing Then
             folder1 = nodx.Tag
         Else
-            folder1 = "\"
+            folder1 = System.IO.Path.DirectorySeparatorChar
         End If
         Dim folderx As String() = System.IO.Directory.GetDirectories(folder1)
         Array.Sort(folderx)
@@ -317,7 +317,7 @@ Public Class MRMain
 
 
             If nodx Is Nothing Then
-                ' The root "\" already ends with a separator, so only its length is removed; below
+                ' The root is the separator itself, so only its length is removed; below
                 ' it the separator is removed too.
                 s1 = file.Remove(0, folder1.Length)
             Else
@@ -349,9 +349,9 @@ Public Class MRMain
     Public Sub Get_files_images()
         Dim folderx As String
         Try
-            folderx = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+            folderx = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
 
-            folderx = folderx + "\images\"
+            folderx = System.IO.Path.Combine(folderx, "images") & System.IO.Path.DirectorySeparatorChar
             Files_Jpg.Items.Clear()
 
             Dim files1 As String() = System.IO.Directory.GetFiles(folderx)
@@ -379,9 +379,9 @@ Public Class MRMain
         If Files_Jpg.SelectedIndices.Count <= 0 Then Exit Sub
 
         Dim folderx As String
-        folderx = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+        folderx = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
 
-        folderx = folderx + "\images\" + Files_Jpg.Items(Files_Jpg.SelectedIndices(0)).Text
+        folderx = System.IO.Path.Combine(folderx, "images", Files_Jpg.Items(Files_Jpg.SelectedIndices(0)).Text)
 
         p_tiles.Image = New Bitmap(folderx)
 
