@@ -24,6 +24,7 @@ Public Class MRMain
         Dim n1 As Integer = 0
         i = 1
         Dim x1, y1 As Integer
+        Randomize()
 
         ' Clears the whole 9x9 array, not just the board, so values from a larger earlier game
         ' never linger.
@@ -62,6 +63,7 @@ Public Class MRMain
 
 
         Set_matrix()
+        If Gr1 IsNot Nothing Then Gr1.Dispose() : p_Game.Image.Dispose()
         p_Game.Image = myBitmap3
         ' Gr1 draws on this new bitmap for every later cell repaint.
         Gr1 = Graphics.FromImage(p_Game.Image)
@@ -112,12 +114,12 @@ Public Class MRMain
         ciax = x * 75 + 5
         ciay = y * 75 + 5
 
-        Gr1.FillRectangle(New SolidBrush(Color.White), ciax, ciay, 74, 74)
+        Gr1.FillRectangle(Brushes.White, ciax, ciay, 74, 74)
 
         If Grid(x, y).show Then
             Gr1.DrawImage(p_tiles.Image, ciax + 2, ciay + 2, Return_Rect(Grid(x, y).value), GraphicsUnit.Pixel)
         Else
-            Gr1.FillRectangle(New SolidBrush(Color.Black), ciax + 3, ciay + 3, 64, 64)
+            Gr1.FillRectangle(Brushes.Black, ciax + 3, ciay + 3, 64, 64)
             Gr1.DrawImage(p_back.Image, ciax, ciay, Return_Rect(Back1), GraphicsUnit.Pixel)
         End If
     End Sub
@@ -177,7 +179,7 @@ Public Class MRMain
         If stato <> 2 Then
             ' The picture is stretched, so clicks are mapped through the box size, not the 75
             ' pixel cells of the bitmap.
-            Dim bounds As Integer = p_Game.Width / (dimen + 1)
+            Dim bounds As Double = p_Game.Width / (dimen + 1)
 
             ciax = Int(e.X / bounds)
 
@@ -258,6 +260,7 @@ Public Class MRMain
                 Next
             Next
         End If
+        Gr2.Dispose()
         p_back.Invalidate()
     End Sub
 
@@ -289,16 +292,19 @@ Public Class MRMain
                 Dim srcRect As System.Drawing.Rectangle = New Rectangle(0, 0, myBitmap3.Width, myBitmap3.Height)
 
                 chebit.DrawImage(myBitmap3, destRect, srcRect, GraphicsUnit.Pixel)
+                myBitmap3.Dispose()
                 p_tiles.Invalidate()
                 x1 = x1 + 1
                 If x1 = 5 Then
                     x1 = 0 : y1 = y1 + 1
                     ' Stops after six rows, 30 images in all.
-                    If y1 > 5 Then Exit Sub
+                    If y1 > 5 Then Exit For
                 End If
             Next
+            chebit.Dispose()
 
         Catch ee As Exception
+            MsgBox("Error reading images!!!", MsgBoxStyle.Critical, "CALVINEX MemoryX")
         End Try
 
     End Sub
@@ -310,7 +316,12 @@ Public Class MRMain
         Else
             folder1 = System.IO.Path.DirectorySeparatorChar
         End If
-        Dim folderx As String() = System.IO.Directory.GetDirectories(folder1)
+        Dim folderx As String()
+        Try
+            folderx = System.IO.Directory.GetDirectories(folder1)
+        Catch ee As Exception
+            Exit Sub
+        End Try
         Array.Sort(folderx)
         Dim n1 As TreeNode
         For Each file As String In folderx
@@ -335,7 +346,7 @@ Public Class MRMain
 
     Private Sub Tree_Folder_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles Tree_Folder.AfterSelect
 
-        Get_folders(e.Node, False)
+        If e.Node.Nodes.Count = 0 Then Get_folders(e.Node, False)
         Folder_l.Text = "Folder:" & e.Node.Tag
 
     End Sub
@@ -383,7 +394,9 @@ Public Class MRMain
 
         folderx = System.IO.Path.Combine(folderx, "images", Files_Jpg.Items(Files_Jpg.SelectedIndices(0)).Text)
 
+        Dim oldTiles As Image = p_tiles.Image
         p_tiles.Image = New Bitmap(folderx)
+        oldTiles.Dispose()
 
     End Sub
 

@@ -96,7 +96,8 @@ Public Class GameTests
     Public Sub Select_draws_a_folders_pictures_five_to_a_row_and_a_new_game_shows_them()
         Dim folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Dim colors = {Color.Red, Color.Lime, Color.Blue, Color.Yellow, Color.Cyan, Color.Magenta}
-        Directory.CreateDirectory(folder)
+        Dim gone = Path.Combine(folder, "gone")
+        Directory.CreateDirectory(gone)
         For i = 0 To colors.Length - 1
             Using picture As New Bitmap(10, 10)
                 Graphics.FromImage(picture).Clear(colors(i))
@@ -111,6 +112,11 @@ Public Class GameTests
             form.Tree_Folder.SelectedNode = nodes.Cast(Of TreeNode).First(Function(n) n.Text = part)
             nodes = form.Tree_Folder.SelectedNode.Nodes
         Next
+        Dim folderNode = form.Tree_Folder.SelectedNode
+        Directory.Delete(gone)
+        form.Tree_Folder.SelectedNode = nodes(0)
+        Assert.Equal("Folder:" & gone, form.Folder_l.Text)
+        form.Tree_Folder.SelectedNode = folderNode
         Assert.Equal("Folder:" & folder, form.Folder_l.Text)
         form.b_select.PerformClick()
         Directory.Delete(folder, True)
@@ -124,7 +130,7 @@ Public Class GameTests
     End Sub
 
     <Fact>
-    Public Sub Set_matrix_places_each_pair_twice_inside_the_board_only()
+    Public Sub Set_matrix_places_each_pair_twice_inside_the_board_only_and_differently_each_start()
         form.NewGame(6)
         form.NewGame(4)
         Dim counts(8) As Integer
@@ -136,6 +142,16 @@ Public Class GameTests
             Next
         Next
         Assert.All(counts.Skip(1), Sub(n) Assert.Equal(2, n))
+
+        Dim layouts As New List(Of String)
+        ' Each start finds the generator in the same state, as a freshly started program does.
+        For start = 1 To 2
+            Rnd(-1) : Randomize(1)
+            Threading.Thread.Sleep(50)
+            form.NewGame(6)
+            layouts.Add(String.Join(",", From x In Enumerable.Range(0, 6) From y In Enumerable.Range(0, 6) Select Cell(form, x, y).value))
+        Next
+        Assert.NotEqual(layouts(0), layouts(1))
     End Sub
 
     <Fact>
