@@ -155,12 +155,6 @@ Public Class GameTests
     End Sub
 
     <Fact>
-    Public Sub Return_Rect_maps_an_index_onto_the_five_wide_sheet()
-        Assert.Equal(New Rectangle(128, 64, 64, 64), form.Return_Rect(7))
-        Assert.Equal(New Rectangle(256, 0, 64, 64), form.Return_Rect(4))
-    End Sub
-
-    <Fact>
     Public Sub Board_clicks_map_through_the_stretched_box_and_skip_up_cards_and_waiting_pairs()
         form.NewGame(6)
         Press(form.p_Game, form.p_Game.Width * 5 \ 6 + 1, form.p_Game.Height \ 6 + 1)

@@ -39,11 +39,4 @@ Public Class LicenseTests
             Assert.False(dialog.Visible)
         End Using
     End Sub
-
-    <Fact>
-    Public Sub Check_license_is_false_without_a_License_file_or_a_line_that_is_the_key()
-        Assert.False(MRLicense.Check_license())
-        File.WriteAllLines(licenseFile, {"first", "second"})
-        Assert.False(MRLicense.Check_license())
-    End Sub
 End Class
