@@ -135,16 +135,16 @@ Public Class MRMain
 
     End Sub
 
-    Private Sub Form1_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub MRMain_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         Paint_ALL_Images()
 
     End Sub
 
-    Private Sub b_newCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_Cancel.Click
+    Private Sub b_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_Cancel.Click
         Panel_New.Visible = False
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MRMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' No game starts unless the licence check passes.
         If Input_BoxX(True) Then
             NewGame(6)

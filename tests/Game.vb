@@ -9,7 +9,7 @@ Module Game
 
     Function Open() As MRMain
         Dim form As New MRMain
-        RemoveHandler form.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), form, "Form1_Load"), EventHandler)
+        RemoveHandler form.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), form, "MRMain_Load"), EventHandler)
         form.Show()
         Return form
     End Function
