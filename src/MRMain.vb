@@ -5,8 +5,8 @@ Public Class MRMain
 
     Dim Grid(8, 8) As MRMXCells
 
-    Dim GAsx(2) As Integer
-    Dim GAsy(2) As Integer
+    Dim TurnedX(2) As Integer
+    Dim TurnedY(2) As Integer
     Dim Back1 As Integer
 
     Dim stato As Integer
@@ -107,20 +107,20 @@ Public Class MRMain
     Sub Paint_single_Images(ByVal x As Integer, ByVal y As Integer)
         If dimen = 0 Then Exit Sub
 
-        Dim ciax, ciay As Integer
+        Dim cellLeft, cellTop As Integer
 
         ' Cells are 75 pixels apart with a 5 pixel margin; the white square wipes the cell's
         ' earlier picture.
-        ciax = x * 75 + 5
-        ciay = y * 75 + 5
+        cellLeft = x * 75 + 5
+        cellTop = y * 75 + 5
 
-        Gr1.FillRectangle(Brushes.White, ciax, ciay, 74, 74)
+        Gr1.FillRectangle(Brushes.White, cellLeft, cellTop, 74, 74)
 
         If Grid(x, y).show Then
-            Gr1.DrawImage(p_tiles.Image, ciax + 2, ciay + 2, Return_Rect(Grid(x, y).value), GraphicsUnit.Pixel)
+            Gr1.DrawImage(p_tiles.Image, cellLeft + 2, cellTop + 2, Return_Rect(Grid(x, y).value), GraphicsUnit.Pixel)
         Else
-            Gr1.FillRectangle(Brushes.Black, ciax + 3, ciay + 3, 64, 64)
-            Gr1.DrawImage(p_back.Image, ciax, ciay, Return_Rect(Back1), GraphicsUnit.Pixel)
+            Gr1.FillRectangle(Brushes.Black, cellLeft + 3, cellTop + 3, 64, 64)
+            Gr1.DrawImage(p_back.Image, cellLeft, cellTop, Return_Rect(Back1), GraphicsUnit.Pixel)
         End If
     End Sub
 
@@ -160,40 +160,40 @@ Public Class MRMain
     ''' </summary>
     Function Return_Rect(ByVal valx As Integer) As System.Drawing.Rectangle
 
-        Dim ciax, ciay As Integer
-        ciax = Int(valx Mod 5)
-        ciay = Int(valx / 5)
+        Dim x, y As Integer
+        x = Int(valx Mod 5)
+        y = Int(valx / 5)
 
-        ciax = ciax * 64
-        ciay = ciay * 64
+        x = x * 64
+        y = y * 64
 
-        Dim x1 As New Rectangle(ciax, ciay, 64, 64)
+        Dim x1 As New Rectangle(x, y, 64, 64)
 
         Return x1
     End Function
     Private Sub p_Game_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles p_Game.MouseDown
-        Dim ciax, ciay As Integer
+        Dim column, row As Integer
 
         ' stato counts the cards turned this move; at 2, clicks are ignored until Timer1 hides or
         ' keeps the pair.
         If stato <> 2 Then
             ' The picture is stretched, so clicks are mapped through the box size, not the 75
             ' pixel cells of the bitmap.
-            Dim bounds As Double = p_Game.Width / (dimen + 1)
+            Dim cellSize As Double = p_Game.Width / (dimen + 1)
 
-            ciax = Int(e.X / bounds)
+            column = Int(e.X / cellSize)
 
-            bounds = p_Game.Height / (dimen + 1)
+            cellSize = p_Game.Height / (dimen + 1)
 
-            ciay = Int(e.Y / bounds)
+            row = Int(e.Y / cellSize)
 
             ' A card already face up, matched or just turned, is not counted again.
-            If Grid(ciax, ciay).show = False Then
-                GAsx(stato) = ciax
-                GAsy(stato) = ciay
+            If Grid(column, row).show = False Then
+                TurnedX(stato) = column
+                TurnedY(stato) = row
                 stato = stato + 1
-                Grid(ciax, ciay).show = True
-                Paint_single_Images(ciax, ciay)
+                Grid(column, row).show = True
+                Paint_single_Images(column, row)
                 If stato = 2 Then Timer1.Enabled = True
 
             End If
@@ -206,12 +206,12 @@ Public Class MRMain
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' Matched pairs stay face up; only a pair with different values is turned back.
         stato = 0
-        If Grid(GAsx(0), GAsy(0)).value <> Grid(GAsx(1), GAsy(1)).value Then
+        If Grid(TurnedX(0), TurnedY(0)).value <> Grid(TurnedX(1), TurnedY(1)).value Then
 
-            Grid(GAsx(0), GAsy(0)).show = False
-            Grid(GAsx(1), GAsy(1)).show = False
-            Paint_single_Images(GAsx(0), GAsy(0))
-            Paint_single_Images(GAsx(1), GAsy(1))
+            Grid(TurnedX(0), TurnedY(0)).show = False
+            Grid(TurnedX(1), TurnedY(1)).show = False
+            Paint_single_Images(TurnedX(0), TurnedY(0))
+            Paint_single_Images(TurnedX(1), TurnedY(1))
 
         End If
         p_Game.Invalidate()
@@ -265,12 +265,12 @@ Public Class MRMain
     End Sub
 
     Private Sub p_back_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles p_back.MouseDown
-        Dim ciax, ciay As Integer
-        ciax = p_back.Width / 5
-        ciay = p_back.Height / 6
+        Dim cellWidth, cellHeight As Integer
+        cellWidth = p_back.Width / 5
+        cellHeight = p_back.Height / 6
         ' Cell index in the 5x6 back sheet; in the 110x138 box a click at (50, 60) gives column 2,
         ' row 2, so Back1 is 12.
-        Back1 = Int(e.X / ciax) + Int(e.Y / ciay) * 5
+        Back1 = Int(e.X / cellWidth) + Int(e.Y / cellHeight) * 5
         SelectBack(True)
     End Sub
 
