@@ -53,18 +53,18 @@ Public Class MRMain
             End If
         End While
     End Sub
-    Sub NewGame(ByVal num1 As Integer)
+    Sub NewGame(ByVal side As Integer)
         ' dimen is the highest cell index, used as the loop bound everywhere.
-        dimen = num1 - 1
+        dimen = side - 1
         ' Removes the red highlight from the back sheet.
         SelectBack(False)
 
-        Dim myBitmap3 As New Bitmap(num1 * 75, num1 * 75, Imaging.PixelFormat.Format24bppRgb)
+        Dim boardBitmap As New Bitmap(side * 75, side * 75, Imaging.PixelFormat.Format24bppRgb)
 
 
         Set_matrix()
         If Gr1 IsNot Nothing Then Gr1.Dispose() : p_Game.Image.Dispose()
-        p_Game.Image = myBitmap3
+        p_Game.Image = boardBitmap
         ' Gr1 draws on this new bitmap for every later cell repaint.
         Gr1 = Graphics.FromImage(p_Game.Image)
 
@@ -89,7 +89,7 @@ Public Class MRMain
     Function Check_Win() As Boolean
         Dim i, a1 As Integer
 
-        Dim vx As Boolean = True
+        Dim allShown As Boolean = True
         ' Before any game dimen is 0 and this returns False.
         If dimen = 0 Then Exit Function
 
@@ -97,12 +97,12 @@ Public Class MRMain
         For a1 = 0 To dimen
             For i = 0 To dimen
 
-                If Grid(a1, i).show = False Then vx = False
+                If Grid(a1, i).show = False Then allShown = False
 
 
             Next
         Next
-        Return vx
+        Return allShown
     End Function
     Sub Paint_single_Images(ByVal x As Integer, ByVal y As Integer)
         If dimen = 0 Then Exit Sub
@@ -235,7 +235,7 @@ Public Class MRMain
         NewGame(6)
         Panel_New.Visible = False
     End Sub
-    Sub SelectBack(ByVal en1 As Boolean)
+    Sub SelectBack(ByVal highlight As Boolean)
         Dim i, i2, a1 As Integer
         i = 0
 
@@ -251,7 +251,7 @@ Public Class MRMain
             Next
 
         Next
-        If en1 Then
+        If highlight Then
             i2 = 0
             For i = 0 To 5
                 For a1 = 0 To 4
@@ -278,7 +278,7 @@ Public Class MRMain
     Sub Create_from_folder(ByVal folderx As String)
         Try
             Dim files1 As String() = System.IO.Directory.GetFiles(folderx)
-            Dim chebit As Graphics = Graphics.FromImage(p_tiles.Image)
+            Dim tilesGraphics As Graphics = Graphics.FromImage(p_tiles.Image)
             Dim x1, y1 As Integer
 
 
@@ -286,13 +286,13 @@ Public Class MRMain
             ' start at 1, so the first slot is never shown as a face.
             For Each file As String In files1
 
-                Dim myBitmap3 As System.Drawing.Image = New Bitmap(file)
+                Dim picture As System.Drawing.Image = New Bitmap(file)
                 Dim destRect As System.Drawing.Rectangle = New Rectangle(x1 * 64, y1 * 64, 64, 64)
 
-                Dim srcRect As System.Drawing.Rectangle = New Rectangle(0, 0, myBitmap3.Width, myBitmap3.Height)
+                Dim srcRect As System.Drawing.Rectangle = New Rectangle(0, 0, picture.Width, picture.Height)
 
-                chebit.DrawImage(myBitmap3, destRect, srcRect, GraphicsUnit.Pixel)
-                myBitmap3.Dispose()
+                tilesGraphics.DrawImage(picture, destRect, srcRect, GraphicsUnit.Pixel)
+                picture.Dispose()
                 p_tiles.Invalidate()
                 x1 = x1 + 1
                 If x1 = 5 Then
@@ -301,7 +301,7 @@ Public Class MRMain
                     If y1 > 5 Then Exit For
                 End If
             Next
-            chebit.Dispose()
+            tilesGraphics.Dispose()
 
         Catch ee As Exception
             MsgBox("Error reading images!!!", MsgBoxStyle.Critical, "CALVINEX MemoryX")
@@ -316,23 +316,23 @@ Public Class MRMain
         Else
             folder1 = System.IO.Path.DirectorySeparatorChar
         End If
-        Dim folderx As String()
+        Dim subfolders As String()
         Try
-            folderx = System.IO.Directory.GetDirectories(folder1)
+            subfolders = System.IO.Directory.GetDirectories(folder1)
         Catch ee As Exception
             Exit Sub
         End Try
-        Array.Sort(folderx)
+        Array.Sort(subfolders)
         Dim n1 As TreeNode
-        For Each file As String In folderx
+        For Each subfolder As String In subfolders
 
 
             If nodx Is Nothing Then
                 ' The root is the separator itself, so only its length is removed; below
                 ' it the separator is removed too.
-                s1 = file.Remove(0, folder1.Length)
+                s1 = subfolder.Remove(0, folder1.Length)
             Else
-                s1 = file.Remove(0, folder1.Length + 1)
+                s1 = subfolder.Remove(0, folder1.Length + 1)
             End If
             If nodx Is Nothing Then
                 n1 = Tree_Folder.Nodes.Add(s1)
@@ -340,7 +340,7 @@ Public Class MRMain
                 n1 = nodx.Nodes.Add(s1)
             End If
             ' The tag holds the full path, which later calls read back.
-            n1.Tag = file
+            n1.Tag = subfolder
         Next
     End Sub
 
