@@ -161,15 +161,13 @@ Public Class MRMain
     Function Return_Rect(ByVal valx As Integer) As System.Drawing.Rectangle
 
         Dim x, y As Integer
-        x = Int(valx Mod 5)
+        x = valx Mod 5
         y = Int(valx / 5)
 
         x = x * 64
         y = y * 64
 
-        Dim x1 As New Rectangle(x, y, 64, 64)
-
-        Return x1
+        Return New Rectangle(x, y, 64, 64)
     End Function
     Private Sub p_Game_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles p_Game.MouseDown
         Dim column, row As Integer
@@ -237,7 +235,6 @@ Public Class MRMain
     End Sub
     Sub SelectBack(ByVal highlight As Boolean)
         Dim i, i2, a1 As Integer
-        i = 0
 
 
         Dim Gr2 As Graphics = Graphics.FromImage(p_back.Image)
